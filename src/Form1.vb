@@ -86,7 +86,7 @@ Public Class Form1
     ''' </summary>
     Function DataIsValid() As Boolean
 
-        If Not (IsNumeric(Me.StartHourTextBox.Text)) Or Me.StartHourTextBox.Text = "" Then
+        If Not (Integer.TryParse(Me.StartHourTextBox.Text, Nothing)) Or Me.StartHourTextBox.Text = "" Then
             MessageBox.Show("Start Hour must be a number")
             StartHourTextBox.Focus()
             StartHourTextBox.SelectAll()
@@ -105,7 +105,7 @@ Public Class Form1
             Exit Function
         End If
 
-        If Not IsNumeric(StartMinuteTextBox.Text) Or StartMinuteTextBox.Text = "" Then
+        If Not Integer.TryParse(StartMinuteTextBox.Text, Nothing) Or StartMinuteTextBox.Text = "" Then
             MessageBox.Show("Start Minute must be a number")
             StartMinuteTextBox.Focus()
             StartMinuteTextBox.SelectAll()
@@ -123,7 +123,7 @@ Public Class Form1
             Exit Function
         End If
         'End hour
-        If Not (IsNumeric(EndHourTextBox.Text)) Or EndHourTextBox.Text = "" Then
+        If Not (Integer.TryParse(EndHourTextBox.Text, Nothing)) Or EndHourTextBox.Text = "" Then
             MessageBox.Show("End Hour must be a number")
             EndHourTextBox.Focus()
             EndHourTextBox.SelectAll()
@@ -152,7 +152,7 @@ Public Class Form1
 
         'end minute
 
-        If Not IsNumeric(EndMinuteTextBox.Text) Or EndMinuteTextBox.Text = "" Then
+        If Not Integer.TryParse(EndMinuteTextBox.Text, Nothing) Or EndMinuteTextBox.Text = "" Then
             MessageBox.Show("End Minute must be a number")
             EndMinuteTextBox.Focus()
             EndMinuteTextBox.SelectAll()

@@ -102,6 +102,7 @@ Public Class Form1Tests
 
     <Theory>
     <InlineData("", "00", "17", "00", "Start Hour must be a number", "StartHourTextBox")>
+    <InlineData("9.5", "15", "17", "45", "Start Hour must be a number", "StartHourTextBox")>
     <InlineData("25", "00", "17", "00", "Only 24 hours in a day", "StartHourTextBox")>
     <InlineData("9", "x", "17", "00", "Start Minute must be a number", "StartMinuteTextBox")>
     <InlineData("9", "61", "17", "00", "Minutes can't be more than 60", "StartMinuteTextBox")>
