@@ -27,7 +27,7 @@ Partial Class Form1
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents ClearButton As System.Windows.Forms.Button
-    Friend WithEvents ListBox2 As System.Windows.Forms.ListBox
+    Friend WithEvents HourTableListBox As System.Windows.Forms.ListBox
     Friend WithEvents EntriesListBox As System.Windows.Forms.ListBox
     Friend WithEvents HoursWorkedLabel As System.Windows.Forms.Label
     Friend WithEvents NumberOfEntriesLabel As System.Windows.Forms.Label
@@ -46,7 +46,7 @@ Partial Class Form1
         Me.Label4 = New System.Windows.Forms.Label
         Me.Label5 = New System.Windows.Forms.Label
         Me.ClearButton = New System.Windows.Forms.Button
-        Me.ListBox2 = New System.Windows.Forms.ListBox
+        Me.HourTableListBox = New System.Windows.Forms.ListBox
         Me.NumberOfEntriesLabel = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
@@ -149,14 +149,14 @@ Partial Class Form1
         Me.ClearButton.TabStop = False
         Me.ClearButton.Text = "Clear All"
         '
-        'ListBox2
+        'HourTableListBox
         '
-        Me.ListBox2.Enabled = False
-        Me.ListBox2.Items.AddRange(New Object() {"1pm" & Microsoft.VisualBasic.ChrW(9) & "13", "2pm" & Microsoft.VisualBasic.ChrW(9) & "14", "3pm" & Microsoft.VisualBasic.ChrW(9) & "15", "4pm" & Microsoft.VisualBasic.ChrW(9) & "16", "5pm" & Microsoft.VisualBasic.ChrW(9) & "17", "6pm" & Microsoft.VisualBasic.ChrW(9) & "18", "7pm" & Microsoft.VisualBasic.ChrW(9) & "19", "8pm" & Microsoft.VisualBasic.ChrW(9) & "20", "9pm" & Microsoft.VisualBasic.ChrW(9) & "21", "10pm" & Microsoft.VisualBasic.ChrW(9) & "22", "11pm" & Microsoft.VisualBasic.ChrW(9) & "23", "12pm" & Microsoft.VisualBasic.ChrW(9) & "24"})
-        Me.ListBox2.Location = New System.Drawing.Point(232, 136)
-        Me.ListBox2.Name = "ListBox2"
-        Me.ListBox2.Size = New System.Drawing.Size(88, 160)
-        Me.ListBox2.TabIndex = 11
+        Me.HourTableListBox.Enabled = False
+        Me.HourTableListBox.Items.AddRange(New Object() {"1pm" & Microsoft.VisualBasic.ChrW(9) & "13", "2pm" & Microsoft.VisualBasic.ChrW(9) & "14", "3pm" & Microsoft.VisualBasic.ChrW(9) & "15", "4pm" & Microsoft.VisualBasic.ChrW(9) & "16", "5pm" & Microsoft.VisualBasic.ChrW(9) & "17", "6pm" & Microsoft.VisualBasic.ChrW(9) & "18", "7pm" & Microsoft.VisualBasic.ChrW(9) & "19", "8pm" & Microsoft.VisualBasic.ChrW(9) & "20", "9pm" & Microsoft.VisualBasic.ChrW(9) & "21", "10pm" & Microsoft.VisualBasic.ChrW(9) & "22", "11pm" & Microsoft.VisualBasic.ChrW(9) & "23", "12pm" & Microsoft.VisualBasic.ChrW(9) & "24"})
+        Me.HourTableListBox.Location = New System.Drawing.Point(232, 136)
+        Me.HourTableListBox.Name = "HourTableListBox"
+        Me.HourTableListBox.Size = New System.Drawing.Size(88, 160)
+        Me.HourTableListBox.TabIndex = 11
         '
         'NumberOfEntriesLabel
         '
@@ -172,7 +172,7 @@ Partial Class Form1
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(344, 365)
         Me.Controls.Add(Me.NumberOfEntriesLabel)
-        Me.Controls.Add(Me.ListBox2)
+        Me.Controls.Add(Me.HourTableListBox)
         Me.Controls.Add(Me.ClearButton)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.Label4)

@@ -76,9 +76,9 @@ Public Class Form1Tests
     Public Sub StartShowsTheHourTableBesideTheList()
         Assert.True(TimeSheet.Visible)
         Assert.NotNull(TimeSheet.Icon)
-        Assert.Equal(12, TimeSheet.ListBox2.Items.Count)
-        Assert.Equal("1pm" & vbTab & "13", TimeSheet.ListBox2.Items(0))
-        Assert.Equal("12pm" & vbTab & "24", TimeSheet.ListBox2.Items(11))
+        Assert.Equal(12, TimeSheet.HourTableListBox.Items.Count)
+        Assert.Equal("1pm" & vbTab & "13", TimeSheet.HourTableListBox.Items(0))
+        Assert.Equal("12pm" & vbTab & "24", TimeSheet.HourTableListBox.Items(11))
         Assert.Equal(0, TimeSheet.EntriesListBox.Items.Count)
     End Sub
 
